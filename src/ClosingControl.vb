@@ -1,0 +1,26 @@
+Public Class ClosingControl
+    Public Property QueueProcessor() As MigrationQueueProcessor = Nothing
+
+    Protected Overrides Sub OnLoad(ByVal e As System.EventArgs)
+        MyBase.OnLoad(e)
+
+        Me.UncancellableOperationsMessage.Visible = Me.QueueProcessor.ProcessingOperationsWhichDoNotSupportCancellation
+
+        ' Started on its own thread so OnLoad returns and the message can be shown while
+        ' StopProcessing runs.
+        Dim StopThread As New Threading.Thread(AddressOf StopProcessing)
+        StopThread.Start()
+
+    End Sub
+
+    Public Sub New(ByVal QueueProcessor As MigrationQueueProcessor)
+
+        ' This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+        Me._QueueProcessor = QueueProcessor
+
+    End Sub
+
+End Class

@@ -13,6 +13,14 @@ Public Class ClosingControl
 
     End Sub
 
+    ''' <summary>
+    ''' Waits for the processor to stop, then closes the host form on its own thread.
+    ''' </summary>
+    Private Sub StopProcessing()
+        Me.QueueProcessor.StopProcessing()
+        Me.Invoke(New MethodInvoker(AddressOf Me.ParentForm.Close))
+    End Sub
+
     Public Sub New(ByVal QueueProcessor As MigrationQueueProcessor)
 
         ' This call is required by the Windows Form Designer.

@@ -1,0 +1,103 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Points the product's folder at a new temporary folder for the whole run, and drives the
+''' program's windows as a user would.
+''' </summary>
+Friend Module TestEnvironment
+
+    Public ReadOnly ProductDirectory As String = CreateProductDirectory()
+
+    Private Function CreateProductDirectory() As String
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "cylatia-tests-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Folder)
+        CylaTia.CylaTiaRegistry.SetValue("", "Install Path", Folder)
+        Return Folder
+    End Function
+
+    ''' <summary>
+    ''' Empties the product's folder, the strategies and the processing mode before each test.
+    ''' </summary>
+    Public Sub ResetStorage()
+        For Each Strategy As MailboxMigrationStrategy In MigrationConfiguration.Instance.MigrationStrategies.ToList()
+            MigrationConfiguration.Instance.RemoveMigrationStrategy(Strategy)
+        Next
+        Directory.Delete(ProductDirectory, True)
+        Directory.CreateDirectory(ProductDirectory)
+        CylaTia.CylaTiaRegistry.SetValue("Services\Migration", "Processing Mode", 0)
+    End Sub
+
+    ''' <summary>
+    ''' Stores an operation as the queue processor leaves it.
+    ''' </summary>
+    Public Function StoreOperation(ByVal Mailbox As String, ByVal Status As MigrationStatus, Optional ByVal FailureMessage As String = Nothing) As MailboxMigrationOperation
+        Dim Operation As New MailboxMigrationOperation With {.Postoffice = "example.org", .Mailbox = Mailbox, .Password = "secret", .Status = Status, .FailureMessage = FailureMessage}
+        Call New MigrationQueue().SaveOperation(Operation)
+        Return Operation
+    End Function
+
+    Public Function Rows(ByVal List As ListView) As String()
+        Return List.Items.Cast(Of ListViewItem)().Select(Function(Item) String.Join("|", Item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(SubItem) SubItem.Text))).ToArray()
+    End Function
+
+    Public Sub SelectRows(ByVal List As ListView, ByVal ParamArray Texts As String())
+        For Each Item As ListViewItem In List.Items
+            Item.Selected = Texts.Contains(Item.SubItems(1).Text)
+        Next
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Opens the Migration Centre as the program does, on the given tab.
+    ''' </summary>
+    Public Function OpenMigrationCentre(ByVal TabText As String) As MigrationCentreForm
+        Dim Centre As New MigrationCentreForm()
+        Centre.Show()
+        Dim Tabs As TabControl = Find(Of TabControl)(Centre, "MigrationCentreTabControl")
+        Tabs.SelectedTab = Tabs.TabPages.Cast(Of TabPage)().Single(Function(Page) Page.Text = TabText)
+        Application.DoEvents()
+        Return Centre
+    End Function
+
+    Public Function Find(Of T As Control)(ByVal Parent As Control, ByVal Name As String) As T
+        Return DirectCast(Parent.Controls.Find(Name, True).Single(), T)
+    End Function
+
+    ''' <summary>
+    ''' Runs Trigger, which shows a modal dialog on this thread, and hands that dialog to Handler.
+    ''' </summary>
+    Public Sub Answer(ByVal Trigger As Action, ByVal Handler As Action(Of Form))
+        Dim Before As Form() = Application.OpenForms.Cast(Of Form)().ToArray()
+        Dim Handled As Boolean = False
+        Using Poll As New Timer With {.Interval = 50}
+            AddHandler Poll.Tick, _
+                Sub()
+                    Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(Open) Open.Visible AndAlso Not Before.Contains(Open))
+                    If Dialog IsNot Nothing AndAlso Not Handled Then
+                        Handled = True
+                        Poll.Stop()
+                        Handler(Dialog)
+                    End If
+                End Sub
+            Poll.Start()
+            Trigger()
+        End Using
+        Assert.True(Handled, "No dialog was shown.")
+    End Sub
+
+    ''' <summary>
+    ''' The text of a message box.
+    ''' </summary>
+    Public Function MessageText(ByVal Box As Form) As String
+        Return CStr(Box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Box))
+    End Function
+
+    Public Sub ClickButton(ByVal Dialog As Form, ByVal Text As String)
+        AllControls(Dialog).OfType(Of Button)().First(Function(Candidate) Candidate.Text.Replace("&", "") = Text).PerformClick()
+    End Sub
+
+    Private Function AllControls(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(Child) {Child}.Concat(AllControls(Child)))
+    End Function
+
+End Module

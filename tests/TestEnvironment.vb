@@ -36,6 +36,17 @@ Friend Module TestEnvironment
         Return Operation
     End Function
 
+    ''' <summary>
+    ''' Adds and saves a strategy as the remote server migration wizard makes it.
+    ''' </summary>
+    Public Function StoreStrategy(ByVal Postoffice As String, Optional ByVal Port As Integer = 1110, Optional ByVal Incremental As Boolean = False) As MailboxMigrationStrategy
+        Dim Strategy As New MailboxMigrationStrategy With {.Postoffice = Postoffice, .SourceDescription = "Remote Server Migration Wizard", _
+            .MigrationStrategy = New RemoteServerMigrationStrategy With {.Server = "127.0.0.1", .Port = Port, .Incremental = Incremental}}
+        MigrationConfiguration.Instance.AddMigrationStrategy(Strategy)
+        Strategy.Serialise()
+        Return Strategy
+    End Function
+
     Public Function Rows(ByVal List As ListView) As String()
         Return List.Items.Cast(Of ListViewItem)().Select(Function(Item) String.Join("|", Item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(SubItem) SubItem.Text))).ToArray()
     End Function
@@ -53,11 +64,15 @@ Friend Module TestEnvironment
     Public Function OpenMigrationCentre(ByVal TabText As String) As MigrationCentreForm
         Dim Centre As New MigrationCentreForm()
         Centre.Show()
+        ShowTab(Centre, TabText)
+        Return Centre
+    End Function
+
+    Public Sub ShowTab(ByVal Centre As MigrationCentreForm, ByVal TabText As String)
         Dim Tabs As TabControl = Find(Of TabControl)(Centre, "MigrationCentreTabControl")
         Tabs.SelectedTab = Tabs.TabPages.Cast(Of TabPage)().Single(Function(Page) Page.Text = TabText)
         Application.DoEvents()
-        Return Centre
-    End Function
+    End Sub
 
     Public Function Find(Of T As Control)(ByVal Parent As Control, ByVal Name As String) As T
         Return DirectCast(Parent.Controls.Find(Name, True).Single(), T)

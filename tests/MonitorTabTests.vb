@@ -101,11 +101,7 @@ Public Class MonitorTabTests
 
             File.WriteAllText(LogFileName, "Logging in")
             Activity.PerformClick()
-            Dim Waited As Integer = 0
-            Do Until File.Exists(Notepad & ".opened") OrElse Waited > 100
-                Threading.Thread.Sleep(100)
-                Waited += 1
-            Loop
+            WaitFor(Function() File.Exists(Notepad & ".opened"))
             Assert.Equal(LogFileName, File.ReadAllText(Notepad & ".opened").Trim())
         End Using
     End Sub
@@ -125,11 +121,7 @@ Public Class MonitorTabTests
             Operation.Status = MigrationStatus.InProgress
             Operation.Progress = 0.5
             Reloaded.SaveOperation(Operation)
-            Dim Started As DateTime = DateTime.Now
-            Do Until Rows(List).Contains("example.org|carol|In Progress|" & String.Format("{0:p0}", 0.5)) OrElse DateTime.Now > Started.AddSeconds(8)
-                Application.DoEvents()
-                Threading.Thread.Sleep(50)
-            Loop
+            WaitFor(Function() Rows(List).Length = 1 AndAlso Rows(List)(0).Contains("In Progress"), 8)
             Assert.Equal({"example.org|carol|In Progress|" & String.Format("{0:p0}", 0.5)}, Rows(List))
         End Using
     End Sub

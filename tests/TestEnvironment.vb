@@ -47,6 +47,26 @@ Friend Module TestEnvironment
         Return Strategy
     End Function
 
+    ''' <summary>
+    ''' The remote POP3 server's folder, as stubs/dovecot.conf names it.
+    ''' </summary>
+    Public Const RemoteServerDirectory As String = "/tmp/cylatia-pop3"
+
+    ''' <summary>
+    ''' Makes a new mailbox of example.org on the remote POP3 server, with Count messages.
+    ''' </summary>
+    Public Sub CreateRemoteMailbox(ByVal Mailbox As String, ByVal Password As String, ByVal Count As Integer)
+        Dim Users As String = Path.Combine(RemoteServerDirectory, "users")
+        File.AppendAllText(Users, Mailbox & "@example.org:{PLAIN}" & Password & vbLf)
+        Dim Maildir As String = Path.Combine(RemoteServerDirectory, "mail", "example.org", Mailbox)
+        If Directory.Exists(Maildir) Then Directory.Delete(Maildir, True)
+        Directory.CreateDirectory(Path.Combine(Maildir, "new"))
+        For Index As Integer = 1 To Count
+            File.WriteAllText(Path.Combine(Maildir, "new", Index & ".eml"), "Subject: Message " & Index & vbCrLf & vbCrLf & "Body " & Index & vbCrLf)
+        Next
+        Process.Start("chown", "-R dovecot:dovecot " & Path.Combine(RemoteServerDirectory, "mail")).WaitForExit()
+    End Sub
+
     Public Function Rows(ByVal List As ListView) As String()
         Return List.Items.Cast(Of ListViewItem)().Select(Function(Item) String.Join("|", Item.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Select(Function(SubItem) SubItem.Text))).ToArray()
     End Function
@@ -79,25 +99,38 @@ Friend Module TestEnvironment
     End Function
 
     ''' <summary>
-    ''' Runs Trigger, which shows a modal dialog on this thread, and hands that dialog to Handler.
+    ''' Runs Trigger, which shows modal dialogs on this thread, and hands each new dialog to the next
+    ''' of the Handlers.
     ''' </summary>
-    Public Sub Answer(ByVal Trigger As Action, ByVal Handler As Action(Of Form))
-        Dim Before As Form() = Application.OpenForms.Cast(Of Form)().ToArray()
-        Dim Handled As Boolean = False
+    Public Sub Answer(ByVal Trigger As Action, ByVal ParamArray Handlers As Action(Of Form)())
+        Dim Seen As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim Handled As Integer = 0
         Using Poll As New Timer With {.Interval = 50}
             AddHandler Poll.Tick, _
                 Sub()
-                    Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(Open) Open.Visible AndAlso Not Before.Contains(Open))
-                    If Dialog IsNot Nothing AndAlso Not Handled Then
-                        Handled = True
-                        Poll.Stop()
-                        Handler(Dialog)
+                    Dim Dialog As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(Open) Open.Visible AndAlso Not Seen.Contains(Open))
+                    If Dialog IsNot Nothing AndAlso Handled < Handlers.Length Then
+                        Seen.Add(Dialog)
+                        Handled += 1
+                        Handlers(Handled - 1)(Dialog)
                     End If
                 End Sub
             Poll.Start()
             Trigger()
         End Using
-        Assert.True(Handled, "No dialog was shown.")
+        Assert.True(Handled = Handlers.Length, "A dialog was not shown.")
+    End Sub
+
+    ''' <summary>
+    ''' Waits, with the windows kept working, until Condition holds.
+    ''' </summary>
+    Public Sub WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Seconds As Integer = 30)
+        Dim Deadline As DateTime = DateTime.Now.AddSeconds(Seconds)
+        Do Until Condition()
+            Assert.True(DateTime.Now < Deadline, "Timed out.")
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
     End Sub
 
     ''' <summary>

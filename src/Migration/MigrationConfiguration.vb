@@ -16,12 +16,18 @@ Namespace Global.CylaTia.Migration
         End Property
 
         ''' <summary>
+        ''' Read once, since the queue processor's thread asks for it at every step.
+        ''' </summary>
+        Private Shared ReadOnly _ProductDirectory As New Lazy(Of String)( _
+            Function() CStr(CylaTiaRegistry.GetValue("", "Install Path", AppDomain.CurrentDomain.BaseDirectory)))
+
+        ''' <summary>
         ''' The product's folder: the registry value "Install Path" under the product's key, else the
         ''' program's own folder.
         ''' </summary>
         Public Shared ReadOnly Property ProductDirectory() As String
             Get
-                Return CStr(CylaTiaRegistry.GetValue("", "Install Path", AppDomain.CurrentDomain.BaseDirectory))
+                Return _ProductDirectory.Value
             End Get
         End Property
 

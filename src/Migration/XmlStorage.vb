@@ -4,31 +4,28 @@ Imports System.Xml.Serialization
 Namespace Global.CylaTia.Migration
 
     ''' <summary>
-    ''' Reads and writes the queue's operations and the strategies as XML files.
+    ''' Reads and writes the queue's operations and the strategies as XML files. One file is read or
+    ''' written at a time, so that the queue processor's writes are never read half done.
     ''' </summary>
     Friend Module XmlStorage
 
+        Private ReadOnly StorageLock As New Object
+
         Public Function Load(Of T)(ByVal FileName As String) As T
-            Using Reader As New FileStream(FileName, FileMode.Open, FileAccess.Read, FileShare.ReadWrite Or FileShare.Delete)
-                Return DirectCast(New XmlSerializer(GetType(T)).Deserialize(Reader), T)
-            End Using
+            SyncLock StorageLock
+                Using Reader As New FileStream(FileName, FileMode.Open, FileAccess.Read)
+                    Return DirectCast(New XmlSerializer(GetType(T)).Deserialize(Reader), T)
+                End Using
+            End SyncLock
         End Function
 
-        ''' <summary>
-        ''' The file is written beside its place and then moved there, so that the queue processor's
-        ''' writes are never read half done.
-        ''' </summary>
         Public Sub Save(Of T)(ByVal Value As T, ByVal FileName As String)
-            Directory.CreateDirectory(Path.GetDirectoryName(FileName))
-            Dim TemporaryFileName As String = FileName & ".tmp"
-            Using Writer As New FileStream(TemporaryFileName, FileMode.Create)
-                Call New XmlSerializer(GetType(T)).Serialize(Writer, Value)
-            End Using
-            If File.Exists(FileName) Then
-                File.Replace(TemporaryFileName, FileName, Nothing)
-            Else
-                File.Move(TemporaryFileName, FileName)
-            End If
+            SyncLock StorageLock
+                Directory.CreateDirectory(Path.GetDirectoryName(FileName))
+                Using Writer As New FileStream(FileName, FileMode.Create)
+                    Call New XmlSerializer(GetType(T)).Serialize(Writer, Value)
+                End Using
+            End SyncLock
         End Sub
 
     End Module

@@ -63,7 +63,7 @@ Partial Class RemoteServerMigrationWizardPage
         Me.RootLayout.RowStyles.Add(New System.Windows.Forms.RowStyle())
         Me.RootLayout.RowStyles.Add(New System.Windows.Forms.RowStyle())
         Me.RootLayout.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
-        Me.RootLayout.Size = New System.Drawing.Size(460, 300)
+        Me.RootLayout.Size = New System.Drawing.Size(500, 300)
         Me.RootLayout.TabIndex = 0
         '
         'ScopeLabel
@@ -143,7 +143,7 @@ Partial Class RemoteServerMigrationWizardPage
         Me.IncrementalCheckBox.AutoSize = True
         Me.IncrementalCheckBox.Name = "IncrementalCheckBox"
         Me.IncrementalCheckBox.TabIndex = 6
-        Me.IncrementalCheckBox.Text = "Incremental: a stopped migration resumes without copying any message twice"
+        Me.IncrementalCheckBox.Text = "Incremental: a stopped migration resumes without copying twice"
         Me.IncrementalCheckBox.UseVisualStyleBackColor = True
         '
         'MailboxesLabel
@@ -171,7 +171,7 @@ Partial Class RemoteServerMigrationWizardPage
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.Controls.Add(Me.RootLayout)
         Me.Name = "RemoteServerMigrationWizardPage"
-        Me.Size = New System.Drawing.Size(460, 300)
+        Me.Size = New System.Drawing.Size(500, 300)
         Me.RootLayout.ResumeLayout(False)
         Me.RootLayout.PerformLayout()
         Me.ScopeLayout.ResumeLayout(False)

@@ -34,7 +34,7 @@ Namespace Global.CylaTia.Forms
             Me.AcceptButton = Me.OKButton
             Me.CancelButton = Me.CancelFormButton
             Me.CancelFormButton.Visible = (Buttons = MessageBoxButtons.OKCancel)
-            Me.ClientSize = New Size(HostedControl.Width, HostedControl.Height + Me.ButtonsLayout.Height)
+            Me.ClientSize = New Size(Me.ClientSize.Width, Me.ClientSize.Height + Me.ButtonsLayout.Height)
         End Sub
 
         ''' <summary>

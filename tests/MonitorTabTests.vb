@@ -40,12 +40,16 @@ Public Class MonitorTabTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub FilterShowsActiveAndQueuedOrCompletedOrAll()
+    Private Shared Sub StoreOneOperationOfEachState()
         StoreOperation("queued", MigrationStatus.Queued)
         StoreOperation("running", MigrationStatus.InProgress)
         StoreOperation("failed", MigrationStatus.InProgress, "Wrong password")
         StoreOperation("done", MigrationStatus.Complete)
+    End Sub
+
+    <Fact>
+    Public Sub FilterShowsActiveAndQueuedOrCompletedOrAll()
+        StoreOneOperationOfEachState()
         Using Centre As MigrationCentreForm = OpenMigrationCentre("Monitor")
             Dim List As ListView = Find(Of ListView)(Centre, "MigrationQueueList")
             Dim Filter As ComboBox = Find(Of ComboBox)(Centre, "FilterControl")
@@ -60,10 +64,7 @@ Public Class MonitorTabTests
 
     <Fact>
     Public Sub CancelTakesOnlyQueuedOrFailedOperationsOutOfTheListAndStorage()
-        StoreOperation("queued", MigrationStatus.Queued)
-        StoreOperation("running", MigrationStatus.InProgress)
-        StoreOperation("failed", MigrationStatus.InProgress, "Wrong password")
-        StoreOperation("done", MigrationStatus.Complete)
+        StoreOneOperationOfEachState()
         Using Centre As MigrationCentreForm = OpenMigrationCentre("Monitor")
             Dim List As ListView = Find(Of ListView)(Centre, "MigrationQueueList")
             Dim CancelMailbox As Button = Find(Of Button)(Centre, "CancelMailboxButton")

@@ -85,8 +85,7 @@ Public Class StrategiesTabTests
         Using Centre As MigrationCentreForm = OpenMigrationCentre("Manage Migration Strategies")
             Dim List As ListView = Find(Of ListView)(Centre, "MigrationStrategiesList")
             Dim Delete As Button = Find(Of Button)(Centre, "DeleteSelectedStrategiesButton")
-            SelectRows(List, "Yes")
-            List.Items(1).Selected = False
+            List.Items(0).Selected = True
             Answer(AddressOf Delete.PerformClick, Sub(Box) ClickButton(Box, "Cancel"))
             Assert.Equal(2, List.Items.Count)
             Answer(AddressOf Delete.PerformClick, Sub(Box) ClickButton(Box, "No"))
@@ -109,8 +108,7 @@ Public Class StrategiesTabTests
             Dim Properties As Button = Find(Of Button)(Centre, "EditSelectedStrategiesButton")
             ' The shipped layout hides this button.
             Properties.Visible = True
-            SelectRows(List, "Yes")
-            List.Items(1).Selected = False
+            List.Items(0).Selected = True
             Answer(AddressOf Properties.PerformClick, _
                 Sub(Box)
                     Assert.Equal("Unable to determine strategy wizard", MessageText(Box))

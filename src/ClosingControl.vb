@@ -14,7 +14,8 @@ Public Class ClosingControl
     End Sub
 
     ''' <summary>
-    ''' Waits for the processor to stop, then closes the host form on its own thread.
+    ''' Runs on its own thread: waits for the processor to stop, then has the UI thread close the
+    ''' host form.
     ''' </summary>
     Private Sub StopProcessing()
         Me.QueueProcessor.StopProcessing()

@@ -75,6 +75,7 @@ Public Class ProcessingTests
 
         Processor.StartProcessing(False)
         WaitFor(Function() Stored("frank").Status = MigrationStatus.Complete)
+        Processor.StopProcessing()
         Dim Copied As String() = File.ReadAllLines(MigrationStrategyWorker.GetMigrationFlagFileName("example.org", "frank")).Where(Function(Entry) Entry.Contains("Copied message")).ToArray()
         Assert.Equal(300, Copied.Length)
         Assert.Equal(300, CopiedMessages("frank").Length)

@@ -39,9 +39,9 @@ Friend Module TestEnvironment
     ''' <summary>
     ''' Adds and saves a strategy as the remote server migration wizard makes it.
     ''' </summary>
-    Public Function StoreStrategy(ByVal Postoffice As String, Optional ByVal Port As Integer = 1110, Optional ByVal Incremental As Boolean = False) As MailboxMigrationStrategy
+    Public Function StoreStrategy(ByVal Postoffice As String, Optional ByVal Incremental As Boolean = False) As MailboxMigrationStrategy
         Dim Strategy As New MailboxMigrationStrategy With {.Postoffice = Postoffice, .SourceDescription = "Remote Server Migration Wizard", _
-            .MigrationStrategy = New RemoteServerMigrationStrategy With {.Server = "127.0.0.1", .Port = Port, .Incremental = Incremental}}
+            .MigrationStrategy = New RemoteServerMigrationStrategy With {.Server = "127.0.0.1", .Port = 1110, .Incremental = Incremental}}
         MigrationConfiguration.Instance.AddMigrationStrategy(Strategy)
         Strategy.Serialise()
         Return Strategy

@@ -54,7 +54,7 @@ Namespace Global.CylaTia.Migration
         End Sub
 
         Public Sub LoadFromStorage()
-            Dim Operations As List(Of MailboxMigrationOperation) = ReadStoredOperations()
+            Dim Operations As List(Of MailboxMigrationOperation) = Me.ReadStoredOperations()
             Me.CompletedMigrations = Operations.Where(Function(Operation) Operation.Status = MigrationStatus.Complete).ToList()
             Me.InProgressMigrations = Operations.Where(Function(Operation) Operation.Status = MigrationStatus.InProgress).ToList()
             Me.QueuedMigrations = Operations.Where(Function(Operation) Operation.Status = MigrationStatus.Queued).ToList()
@@ -62,7 +62,7 @@ Namespace Global.CylaTia.Migration
         End Sub
 
         Public Sub QueueMailboxForMigration(ByVal Operation As MailboxMigrationOperation)
-            SaveOperation(Operation)
+            Me.SaveOperation(Operation)
             Me.QueuedMigrations.Add(Operation)
             RaiseEvent MailboxQueuedForMigration(Me, Operation)
         End Sub

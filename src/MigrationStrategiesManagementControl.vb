@@ -288,12 +288,7 @@ Public Class MigrationStrategiesManagementControl
 
         For Each MigratorType As Type In Extensions
             ' Without a DisplayNameAttribute, the type name is the display name.
-            Dim sDisplayName As String = MigratorType.Name
-            Dim DisplayNameAttrib As System.ComponentModel.DisplayNameAttribute = _
-                    MigratorType.GetCustomAttributes(GetType(System.ComponentModel.DisplayNameAttribute), False).FirstOrDefault
-            If DisplayNameAttrib IsNot Nothing Then
-                sDisplayName = DisplayNameAttrib.DisplayName
-            End If
+            Dim sDisplayName As String = MigrationWizardSource.GetDisplayName(MigratorType)
 
             ' The match is exact and case-sensitive against the strategy's SourceDescription. The
             ' first match wins.

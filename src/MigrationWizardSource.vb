@@ -13,6 +13,9 @@ Public MustInherit Class MigrationWizardSource
         End Get
     End Property
 
+    ''' <summary>
+    ''' The type's DisplayNameAttribute, else its type name.
+    ''' </summary>
     Public Shared Function GetDisplayName(ByVal SourceType As Type) As String
         Dim DisplayNameAttrib As System.ComponentModel.DisplayNameAttribute = _
             SourceType.GetCustomAttributes(GetType(System.ComponentModel.DisplayNameAttribute), False).FirstOrDefault()

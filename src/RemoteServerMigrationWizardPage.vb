@@ -54,8 +54,8 @@ Public Class RemoteServerMigrationWizardPage
     ''' </summary>
     Public Sub Apply() Implements IAppliable.Apply
         Dim Postoffice As String = If(Me.ServerScopeRadioButton.Checked, MailboxMigrationStrategy.ServerScopePostoffice, Me.PostofficeTextBox.Text)
-        Dim Strategy As MailboxMigrationStrategy = MigrationConfiguration.Instance.GetMailboxMigrationStrategy(Postoffice, Nothing)
-        If Strategy Is Nothing OrElse Strategy.Postoffice <> Postoffice Then
+        Dim Strategy As MailboxMigrationStrategy = MigrationConfiguration.Instance.MigrationStrategies.FirstOrDefault(Function(Existing) Existing.Postoffice = Postoffice)
+        If Strategy Is Nothing Then
             Strategy = New MailboxMigrationStrategy With {.Postoffice = Postoffice}
             MigrationConfiguration.Instance.AddMigrationStrategy(Strategy)
         End If

@@ -62,10 +62,8 @@ Namespace Global.CylaTia.Forms
             '
             'UserControlHostForm
             '
-            Me.AcceptButton = Me.OKButton
             Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
             Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-            Me.CancelButton = Me.CancelFormButton
             Me.ClientSize = New System.Drawing.Size(384, 262)
             Me.Controls.Add(Me.ButtonsLayout)
             Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog

@@ -16,8 +16,6 @@ Namespace Global.CylaTia.Forms
             Me.Text = Title
             Me.ButtonsLayout.Visible = False
             Me.ControlBox = False
-            Me.AcceptButton = Nothing
-            Me.CancelButton = Nothing
             Me.ClientSize = HostedControl.Size
             HostedControl.Dock = DockStyle.Fill
             Me.Controls.Add(HostedControl)

@@ -2,6 +2,10 @@ Imports CylaTia
 
 Public Class AdvancedTabTests
 
+    Public Sub New()
+        ResetStorage()
+    End Sub
+
     <Fact>
     Public Sub ApplyStoresTheChangedCaptureSettingsWhichTheNextStartShows()
         Using Key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\CylaTia\CylaTia\Providers\Authentication")

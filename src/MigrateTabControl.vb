@@ -8,6 +8,7 @@ Public Class MigrateTabControl
         ' earlier gets no queue.
         Dim Wizard As New MigrationWizard(Queue, Source)
         Wizard.ShowDialog(Me)
+        Wizard.Dispose()
     End Sub
 
     ''' <summary>

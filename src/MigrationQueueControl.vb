@@ -122,6 +122,11 @@ Public Class MigrationQueueControl
     End Sub
 
     Public Sub RemoveOperation(ByVal Operation As MailboxMigrationOperation)
+        ' Like AddOperation, a call off the UI thread is queued to the UI thread.
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New Action(Of MailboxMigrationOperation)(AddressOf Me.RemoveOperation), Operation)
+            Exit Sub
+        End If
         Dim Item As ListViewItem = FindListViewItemForOperation(Operation)
 
         ' Operations that are not shown are ignored.

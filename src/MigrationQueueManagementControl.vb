@@ -25,6 +25,7 @@ Public Class MigrationQueueManagementControl
             Dim Worker As New ApplyMigrationModelWorker(ConfigureMigrationOperationInterface.MigrationOperation, Me.Queue)
             Worker.ApplyMigrationModel()
         End If
+        HostForm.Dispose()
     End Sub
 
     Private Sub SetControlsStatus()

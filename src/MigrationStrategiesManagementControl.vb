@@ -152,6 +152,11 @@ Public Class MigrationStrategiesManagementControl
     End Sub
 
     Private Sub HandleQueueReloaded(ByVal Sender As Object)
+        ' The rows are walked on the UI thread, as the queue can reload on another thread.
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of Object)(AddressOf HandleQueueReloaded), Sender)
+            Exit Sub
+        End If
         For Each LI As ListViewItem In MigrationStrategiesList.Items
             ' A reload can change every count, so all rows are recomputed.
             Dim Strategy As CylaTia.Migration.MailboxMigrationStrategy = LI.Tag
@@ -316,6 +321,7 @@ Public Class MigrationStrategiesManagementControl
             Dim Migration As New MigrationWizard(Me.Queue, Wiz)
             ' The wizard is shown modally and owned by this control.
             Migration.ShowDialog(Me)
+            Migration.Dispose()
         Else
             MsgBox("Unable to determine strategy wizard")
 

@@ -79,6 +79,15 @@ Public Class MonitorTabTests
             Answer(AddressOf CancelMailbox.PerformClick, Sub(Box) ClickButton(Box, "Yes"))
             Assert.Equal({"done", "running"}, List.Items.Cast(Of ListViewItem)().Select(Function(Item) Item.SubItems(1).Text))
             Assert.Equal({"running", "done"}, New MigrationQueue().ReadStoredOperations().Select(Function(Operation) Operation.Mailbox))
+
+            ' A cancel made on another thread reaches the list on the UI thread.
+            Dim Done As MailboxMigrationOperation = Centre.MigrationQueue.CompletedMigrations.Single()
+            Control.CheckForIllegalCrossThreadCalls = True
+            Dim Cancel As Threading.Tasks.Task = Threading.Tasks.Task.Run(Sub() Centre.MigrationQueue.CancelMigration(Done))
+            WaitFor(Function() Cancel.IsCompleted AndAlso List.Items.Count = 1)
+            Control.CheckForIllegalCrossThreadCalls = False
+            Assert.Null(Cancel.Exception)
+            Assert.Equal("running", List.Items(0).SubItems(1).Text)
         End Using
     End Sub
 

@@ -1,6 +1,4 @@
 Public Class MigrationCentreForm
-    ' Method OnLoad
-    ' When the form loads, reload the queue.
 
     Public Sub New()
         InitializeComponent()

@@ -287,8 +287,8 @@ Public Class MigrationStrategiesManagementControl
 
     Private Function GetWizardByDisplayName(ByVal sTargetDisplayName As String) As Type
 
-        Dim PrintProcessTemplate As Type = GetType(MigrationWizardSource)
-        Dim Extensions As List(Of Type) = ReflectionExtensions.FindImplementingTypes(PrintProcessTemplate, _
+        Dim WizardSourceTemplate As Type = GetType(MigrationWizardSource)
+        Dim Extensions As List(Of Type) = ReflectionExtensions.FindImplementingTypes(WizardSourceTemplate, _
             MigrationWizardSource.ExtensionsDirectory, True)
 
         For Each MigratorType As Type In Extensions
@@ -314,8 +314,7 @@ Public Class MigrationStrategiesManagementControl
         End If
         Dim Strategy As CylaTia.Migration.MailboxMigrationStrategy = _
                 SelectedStrategies.First
-        Dim Extension As Type = GetType(MigrationWizardSource)
-        Extension = GetWizardByDisplayName(Strategy.SourceDescription)
+        Dim Extension As Type = GetWizardByDisplayName(Strategy.SourceDescription)
         If Extension IsNot Nothing Then
             Dim Wiz As MigrationWizardSource = Extension.Assembly.CreateInstance(Extension.FullName)
             Dim Migration As New MigrationWizard(Me.Queue, Wiz)

@@ -70,7 +70,7 @@ Public Class MailboxCreationOptionsControl
     End Property
 
     ''' <summary>
-    ''' Occurs when the the apply state changes
+    ''' Occurs when the apply state changes
     ''' </summary>
     Public Event CanApplyChanged() Implements CylaTia.Forms.IAppliable.CanApplyChanged
 

@@ -16,14 +16,13 @@ Public Class MessageStoreMigrationOptionsControl
 
     Public ReadOnly Property CanApply() As Boolean Implements CylaTia.Forms.IAppliable.CanApply
         Get
-            ' Evaluates as (Checked = stored) = False, so this is true only when the box differs
-            ' from the stored value; an absent value reads as False.
-            Return Me.MigrateExistingCheckBox.Checked = CylaTiaRegistry.GetBooleanValue("Providers\Authentication", "Migrate Existing", False) = False
+            ' True only when the box differs from the stored value; an absent value reads as False.
+            Return Me.MigrateExistingCheckBox.Checked <> CylaTiaRegistry.GetBooleanValue("Providers\Authentication", "Migrate Existing", False)
         End Get
     End Property
 
     ''' <summary>
-    ''' Occurs when the the apply state changes
+    ''' Occurs when the apply state changes
     ''' </summary>
     Public Event CanApplyChanged() Implements CylaTia.Forms.IAppliable.CanApplyChanged
 

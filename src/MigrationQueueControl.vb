@@ -243,7 +243,7 @@ Public Class MigrationQueueControl
         MyBase.OnLoad(e)
         ' This fires SelectedIndexChanged and loads the list. It must run before auto-refresh is
         ' enabled so the refresh uses a valid filter.
-        FilterControl.SelectedIndex = 0
+        Me.Filter = FilterSetting.InProgressAndQueued
         Me.RefreshAutomaticallyCheckbox.Checked = Not QueueTooLargeForAutoRefresh
     End Sub
 
